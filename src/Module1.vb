@@ -1,0 +1,3 @@
+Module Module1
+
+End Module
