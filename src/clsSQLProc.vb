@@ -267,6 +267,17 @@ Partial Public Class clsSQLProc
         End Select
     End Sub
 
+    ''' <summary>
+    ''' A one-time or daily source is due when its pending time has passed.
+    ''' </summary>
+    Public Function isOneTime() As Boolean
+        Return CanExtract()
+    End Function
+
+    Public Function isDaily() As Boolean
+        Return CanExtract()
+    End Function
+
     Public Sub ReadCustomerData()
 
         Status = ""

@@ -27,7 +27,7 @@ Public Class clsXMLParameters
 
     Public ServicePage As String
 
-    Public ServerURL As String
+    Public ServerURL As String = My.Settings.waTester_Cronus_wsRepport
     Public Name As String
     Public UserName As String
     Public Password As String
