@@ -34,7 +34,6 @@ Public Class clsExtract
             If CType(Current.RecordID, Guid) = MyRecordID Then
                 Current.ResetTimer()
                 Current.loadXMLConfig(MyRecordID)
-                Current.nextTimer()
             End If
         Next
     End Sub

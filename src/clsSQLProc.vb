@@ -167,15 +167,18 @@ Partial Public Class clsSQLProc
             Case ScheduleType.Daily
                 SetDaily()
             Case ScheduleType.Weekly
+                SetWeekly()
             Case ScheduleType.Monthly
         End Select
     End Sub
 
     Public Sub SetOneTime()
-        ' The start date is taken only when nothing is pending, so repeated NextTimer calls keep
-        ' the same one-time schedule.
-        If TimeToExtract = New Date(1753, 1, 1) Then
+        ' The start date is taken only when nothing is pending and that moment is still to come;
+        ' the call made when the source runs clears it, so a one-time source runs once.
+        If TimeToExtract = New Date(1753, 1, 1) And oXMLParam.StartDate > Now Then
             TimeToExtract = oXMLParam.StartDate
+        Else
+            TimeToExtract = New Date(1753, 1, 1)
         End If
     End Sub
 
@@ -209,15 +212,7 @@ Partial Public Class clsSQLProc
         If oXMLParam.OccurOnceEvery = DailyFrequencyType.Occur_Every Then
             ' In interval mode the candidate time is Now plus OccurEveryNumber hours, minutes or
             ' seconds.
-            TheDate = Now
-            Select Case oXMLParam.DailyFrequencyTime
-                Case DailyFrequencyHourOrMinute.Hour
-                    TheDate = DateAdd(DateInterval.Hour, oXMLParam.OccurEveryNumber, TheDate)
-                Case DailyFrequencyHourOrMinute.Second
-                    TheDate = DateAdd(DateInterval.Second, oXMLParam.OccurEveryNumber, TheDate)
-                Case DailyFrequencyHourOrMinute.Minute
-                    TheDate = DateAdd(DateInterval.Minute, oXMLParam.OccurEveryNumber, TheDate)
-            End Select
+            TheDate = NextInterval()
             Dim StartTime As TimeSpan = oXMLParam.OccurStart.TimeOfDay
             Dim EndTime As TimeSpan = oXMLParam.OccurEnd.TimeOfDay
             Dim CurrentSchedule As TimeSpan = TheDate.TimeOfDay
@@ -241,6 +236,57 @@ Partial Public Class clsSQLProc
             End If
         End If
 
+        CheckDuration()
+    End Sub
+
+    ''' <summary>
+    ''' The first time from now on of a checked day whose week (counted from the week of
+    ''' DurationStart) is one of every WeeklyRecur weeks: the daily time, or in interval mode the
+    ''' next interval from now inside that day's window.
+    ''' </summary>
+    Public Sub SetWeekly()
+        Dim Days() As Integer = {oXMLParam.Sunday, oXMLParam.Monday, oXMLParam.Tuesday, oXMLParam.Wednesday, oXMLParam.Thursday, oXMLParam.Friday, oXMLParam.Saturday}
+        Dim Recur As Integer = Math.Max(oXMLParam.WeeklyRecur, 1)
+        Dim FirstSunday As Date = oXMLParam.DurationStart.Date.AddDays(-oXMLParam.DurationStart.DayOfWeek)
+        Dim StartTime As TimeSpan = oXMLParam.OccurStart.TimeOfDay
+        Dim EndTime As TimeSpan = oXMLParam.OccurEnd.TimeOfDay
+        If StartTime >= EndTime Then EndTime += New TimeSpan(24, 0, 0)
+        Dim TheDate As Date = NextInterval()
+
+        TimeToExtract = New Date(1753, 1, 1)
+        ' Yesterday comes first, since its window may run past midnight into today.
+        For i As Integer = -1 To 7 * Recur
+            Dim TheDay As Date = Now.Date.AddDays(i)
+            Dim Week As Integer = CInt(Math.Floor((TheDay - FirstSunday).TotalDays / 7))
+            If Days(TheDay.DayOfWeek) = 1 And ((Week Mod Recur) + Recur) Mod Recur = 0 Then
+                If oXMLParam.OccurOnceEvery = DailyFrequencyType.Occur_Once Then
+                    If TheDay + oXMLParam.OccurOnce.TimeOfDay >= Now Then TimeToExtract = TheDay + oXMLParam.OccurOnce.TimeOfDay
+                ElseIf TheDate < TheDay + StartTime Then
+                    TimeToExtract = TheDay + StartTime
+                ElseIf TheDate <= TheDay + EndTime Then
+                    TimeToExtract = TheDate
+                End If
+                If TimeToExtract <> New Date(1753, 1, 1) Then Exit For
+            End If
+        Next
+
+        CheckDuration()
+    End Sub
+
+    Private Function NextInterval() As Date
+        Dim TheDate As Date = Now
+        Select Case oXMLParam.DailyFrequencyTime
+            Case DailyFrequencyHourOrMinute.Hour
+                TheDate = DateAdd(DateInterval.Hour, oXMLParam.OccurEveryNumber, TheDate)
+            Case DailyFrequencyHourOrMinute.Second
+                TheDate = DateAdd(DateInterval.Second, oXMLParam.OccurEveryNumber, TheDate)
+            Case DailyFrequencyHourOrMinute.Minute
+                TheDate = DateAdd(DateInterval.Minute, oXMLParam.OccurEveryNumber, TheDate)
+        End Select
+        Return TheDate
+    End Function
+
+    Private Sub CheckDuration()
         ' A time outside the duration range resets to the sentinel, so CanExtract returns False.
         ' Without an end date, only the start bound applies.
         If oXMLParam.EndNoDate = DurationDate.End_Date Then

@@ -154,16 +154,15 @@ Public Class clsXMLParameters
     ''' <remarks></remarks>
 
     Public Sub ReadParameters()
-        If Not IO.File.Exists(FileConfig) Then
-            Exit Sub
-        End If
-
         Dim doc As New XmlDocument()
         doc.XmlResolver = Nothing
         Dim root As XmlNode
 
-        ' Load current file
-        doc.Load(FileConfig)
+        ' Load current file; without one, every field reads as its default, as for a record the
+        ' file does not hold.
+        If IO.File.Exists(FileConfig) Then
+            doc.Load(FileConfig)
+        End If
 
         root = doc.SelectSingleNode("Service")
         If root Is Nothing Then

@@ -338,6 +338,7 @@ Public Class frmPreference
             ' and the stored records stay unchanged.
             If oExtract.ObjectParam.RemoveRecord(New Guid(sID)) Then
                 dgExtractionList.Rows.Remove(dgExtractionList.SelectedRows(0))
+                oExtract.ReloadXML()
             End If
         Catch ex As Exception
         End Try
