@@ -35,7 +35,7 @@ Partial Class frmLicence
         Me.txtLicence.ReadOnly = True
         Me.txtLicence.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.txtLicence.Size = New System.Drawing.Size(460, 250)
-        Me.txtLicence.TabIndex = 0
+        Me.txtLicence.TabIndex = 1
         '
         'btnClose
         '
@@ -43,7 +43,7 @@ Partial Class frmLicence
         Me.btnClose.Location = New System.Drawing.Point(397, 272)
         Me.btnClose.Name = "btnClose"
         Me.btnClose.Size = New System.Drawing.Size(75, 23)
-        Me.btnClose.TabIndex = 1
+        Me.btnClose.TabIndex = 0
         Me.btnClose.Text = "Fermé"
         Me.btnClose.UseVisualStyleBackColor = True
         '

@@ -2,7 +2,6 @@ Public Class frmLicence
 
     Private Sub frmLicence_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         txtLicence.Text = My.Resources.Licence
-        txtLicence.SelectionLength = 0
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
