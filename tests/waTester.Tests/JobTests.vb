@@ -219,7 +219,7 @@ Public Class JobTests
         Dim once As clsXMLParameters = SaveSource("Une fois", "Secret123", "SELECT * FROM Clients")
         once.RecordID = once.RecordID
         once.TimerType = ScheduleType.OneTime
-        once.StartDate = Now.AddSeconds(3)
+        once.StartDate = Now.AddSeconds(8)
         once.SaveParameter()
         Dim weekly As clsXMLParameters = SaveWeekly("Hebdo", Now.AddHours(-1).DayOfWeek)
         Dim otherDay As clsXMLParameters = SaveWeekly("Autre jour", Now.AddDays(3).DayOfWeek)
