@@ -246,7 +246,7 @@ Partial Public Class clsSQLProc
     ''' </summary>
     Public Sub SetWeekly()
         Dim Days() As Integer = {oXMLParam.Sunday, oXMLParam.Monday, oXMLParam.Tuesday, oXMLParam.Wednesday, oXMLParam.Thursday, oXMLParam.Friday, oXMLParam.Saturday}
-        Dim Recur As Integer = Math.Max(oXMLParam.WeeklyRecur, 1)
+        Dim Recur As Integer = oXMLParam.WeeklyRecur
         Dim FirstSunday As Date = oXMLParam.DurationStart.Date.AddDays(-oXMLParam.DurationStart.DayOfWeek)
         Dim StartTime As TimeSpan = oXMLParam.OccurStart.TimeOfDay
         Dim EndTime As TimeSpan = oXMLParam.OccurEnd.TimeOfDay
@@ -259,8 +259,9 @@ Partial Public Class clsSQLProc
             Dim TheDay As Date = Now.Date.AddDays(i)
             Dim Week As Integer = CInt(Math.Floor((TheDay - FirstSunday).TotalDays / 7))
             If Days(TheDay.DayOfWeek) = 1 And ((Week Mod Recur) + Recur) Mod Recur = 0 Then
+                Dim Toext As Date = TheDay + oXMLParam.OccurOnce.TimeOfDay
                 If oXMLParam.OccurOnceEvery = DailyFrequencyType.Occur_Once Then
-                    If TheDay + oXMLParam.OccurOnce.TimeOfDay >= Now Then TimeToExtract = TheDay + oXMLParam.OccurOnce.TimeOfDay
+                    If Toext >= Now Then TimeToExtract = Toext
                 ElseIf TheDate < TheDay + StartTime Then
                     TimeToExtract = TheDay + StartTime
                 ElseIf TheDate <= TheDay + EndTime Then

@@ -4,10 +4,9 @@ Public Class frmSQL
     ''' </summary>
     Public RecordID As String = ""
     Public AllReports As DataSet
-    Dim oXMLParam As New clsXMLParameters
     ''' <summary>
-    ''' The record as it was read at load, written back when the dialog closes without OK after
-    ''' frmSchedule has stored a schedule for it.
+    ''' The record as it was read at load, shown in the dialog and written back when the dialog
+    ''' closes without OK after frmSchedule has stored a schedule for it.
     ''' </summary>
     Dim oLoadedParam As clsXMLParameters
     Dim IsNew As Boolean = False
@@ -40,34 +39,33 @@ Public Class frmSQL
         oLoadedParam = New clsXMLParameters
         ' Setting RecordID reads the stored record.
         oLoadedParam.RecordID = New Guid(RecordID)
-        oXMLParam = oLoadedParam
 
-        txtName.Text = oXMLParam.Name
+        txtName.Text = oLoadedParam.Name
         For Each itm In cbServerType.Items
-            If itm.Value.ToString = oXMLParam.ServerType Then
+            If itm.Value.ToString = oLoadedParam.ServerType Then
                 cbServerType.SelectedItem = itm
                 Exit For
             End If
         Next
         ' A new source keeps the designer's default, enabled.
-        If Not IsNew Then chkEnabled.Checked = oXMLParam.Enabled
-        txtServer.Text = oXMLParam.Server
-        txtDatabase.Text = oXMLParam.Database
-        txtUserName.Text = oXMLParam.UserName
-        txtPassword.Text = oXMLParam.Password
-        txtExcelFilename.Text = oXMLParam.ExcelFullPathFilename
-        txtExcelType.Text = oXMLParam.ExcelType
-        txtStatement1.Text = oXMLParam.Statement1
-        txtStatement2.Text = oXMLParam.Statement2
-        txtStatement3.Text = oXMLParam.Statement3
-        txtStatement4.Text = oXMLParam.Statement4
-        txtSchedule.Text = oXMLParam.ScheduleDescription
+        If Not IsNew Then chkEnabled.Checked = oLoadedParam.Enabled
+        txtServer.Text = oLoadedParam.Server
+        txtDatabase.Text = oLoadedParam.Database
+        txtUserName.Text = oLoadedParam.UserName
+        txtPassword.Text = oLoadedParam.Password
+        txtExcelFilename.Text = oLoadedParam.ExcelFullPathFilename
+        txtExcelType.Text = oLoadedParam.ExcelType
+        txtStatement1.Text = oLoadedParam.Statement1
+        txtStatement2.Text = oLoadedParam.Statement2
+        txtStatement3.Text = oLoadedParam.Statement3
+        txtStatement4.Text = oLoadedParam.Statement4
+        txtSchedule.Text = oLoadedParam.ScheduleDescription
     End Sub
 
     Public Sub SaveParameter()
         ' A fresh read, so the schedule that frmSchedule stored is written back with the fields
         ' of this dialog.
-        oXMLParam = New clsXMLParameters
+        Dim oXMLParam As New clsXMLParameters
         oXMLParam.RecordID = New Guid(RecordID)
 
         oXMLParam.Name = txtName.Text
@@ -91,7 +89,7 @@ Public Class frmSQL
         oForm.RecordID = RecordID
         bScheduleOpened = True
         oForm.ShowDialog()
-        oXMLParam = New clsXMLParameters
+        Dim oXMLParam As New clsXMLParameters
         oXMLParam.RecordID = New Guid(RecordID)
         txtSchedule.Text = oXMLParam.ScheduleDescription
     End Sub

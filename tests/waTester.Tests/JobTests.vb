@@ -236,20 +236,7 @@ Public Class JobTests
     Private Function SaveWeekly(ByVal name As String, ByVal day As DayOfWeek) As clsXMLParameters
         Dim source As clsXMLParameters = SaveSource(name, "Secret123", "SELECT * FROM Clients")
         source.RecordID = source.RecordID
-        source.TimerType = ScheduleType.Weekly
-        source.Monday = 0
-        Select Case day
-            Case DayOfWeek.Sunday : source.Sunday = 1
-            Case DayOfWeek.Monday : source.Monday = 1
-            Case DayOfWeek.Tuesday : source.Tuesday = 1
-            Case DayOfWeek.Wednesday : source.Wednesday = 1
-            Case DayOfWeek.Thursday : source.Thursday = 1
-            Case DayOfWeek.Friday : source.Friday = 1
-            Case DayOfWeek.Saturday : source.Saturday = 1
-        End Select
-        source.OccurStart = Now.AddHours(-1)
-        source.OccurEnd = Now.AddHours(1)
-        source.DurationStart = Now.AddMinutes(-1)
+        PlanWeekly(source, day, Now.AddMinutes(-1))
         source.SaveParameter()
         Return source
     End Function

@@ -104,20 +104,10 @@ Public Class RuleTests
 
     Private Function Weekly(ByVal day As DayOfWeek, ByVal recur As Integer, ByVal since As Date) As clsSQLProc
         Return Planned(Sub(p)
-                           p.TimerType = ScheduleType.Weekly
+                           PlanWeekly(p, day, since)
                            p.WeeklyRecur = recur
-                           p.Monday = If(day = DayOfWeek.Monday, 1, 0)
-                           p.Sunday = If(day = DayOfWeek.Sunday, 1, 0)
-                           p.Tuesday = If(day = DayOfWeek.Tuesday, 1, 0)
-                           p.Wednesday = If(day = DayOfWeek.Wednesday, 1, 0)
-                           p.Thursday = If(day = DayOfWeek.Thursday, 1, 0)
-                           p.Friday = If(day = DayOfWeek.Friday, 1, 0)
-                           p.Saturday = If(day = DayOfWeek.Saturday, 1, 0)
                            p.DailyFrequencyTime = DailyFrequencyHourOrMinute.Minute
                            p.OccurEveryNumber = 5
-                           p.OccurStart = Now.AddHours(-1)
-                           p.OccurEnd = Now.AddHours(1)
-                           p.DurationStart = since
                        End Sub)
     End Function
 

@@ -108,6 +108,21 @@ Public MustInherit Class ProgramTest
         Return p
     End Function
 
+    ''' <summary>A weekly schedule on one day only, every interval inside a window from one hour before now to one hour after.</summary>
+    Protected Shared Sub PlanWeekly(ByVal p As clsXMLParameters, ByVal day As DayOfWeek, ByVal since As Date)
+        p.TimerType = ScheduleType.Weekly
+        p.Sunday = If(day = DayOfWeek.Sunday, 1, 0)
+        p.Monday = If(day = DayOfWeek.Monday, 1, 0)
+        p.Tuesday = If(day = DayOfWeek.Tuesday, 1, 0)
+        p.Wednesday = If(day = DayOfWeek.Wednesday, 1, 0)
+        p.Thursday = If(day = DayOfWeek.Thursday, 1, 0)
+        p.Friday = If(day = DayOfWeek.Friday, 1, 0)
+        p.Saturday = If(day = DayOfWeek.Saturday, 1, 0)
+        p.OccurStart = Now.AddHours(-1)
+        p.OccurEnd = Now.AddHours(1)
+        p.DurationStart = since
+    End Sub
+
     Protected Function OpenMainWindow() As frmPreference
         Dim form As New frmPreference
         form.Show()
