@@ -214,6 +214,44 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub Started_service_sends_the_rows_of_an_Excel_source()
+        SaveAccount(AccountPassword)
+        Dim workbook As clsXMLParameters = SaveExcel("Inventaire", Path.Combine(Services.Root, "stubs", "OleDb", "sample.xlsx"), "SELECT Article, Quantite FROM [Feuil1$] WHERE Categorie = 'Mobilier'", "SELECT * FROM [Feuil2$]")
+        Dim missing As clsXMLParameters = SaveExcel("Absent", Path.Combine(Services.Work, "absent.xlsx"), "SELECT * FROM [Feuil1$]")
+        Dim form As frmPreference = OpenMainWindow()
+        form.btnStart.PerformClick()
+        Assert.True(RunUntil(Function() ReceivedFor(workbook.RecordID).Length >= 2 And form.txtStatus.Text.Contains("Absent"), 30), form.txtStatus.Text)
+        Assert.True(RunUntil(Function() ReceivedFor(workbook.RecordID).Length >= 4, 10), "Le service ne continue pas.")
+        form.btnStop.PerformClick()
+
+        Assert.Equal({"Chaise", "Table"}, SentValues(workbook.RecordID, 1, "/Data/Row/Article"))
+        Assert.Equal({"12", "4"}, SentValues(workbook.RecordID, 1, "/Data/Row/Quantite"))
+        Assert.Equal({"Bois du Nord", "Lumina"}, SentValues(workbook.RecordID, 2, "/Data/Row/Fournisseur"))
+        Assert.Contains("Erreur d'exécution de Absent. Requête SQL(1)", form.txtStatus.Text)
+        Assert.Contains("absent.xlsx", form.txtStatus.Text)
+        Assert.Empty(ReceivedFor(missing.RecordID))
+    End Sub
+
+    Private Function SaveExcel(ByVal name As String, ByVal workbook As String, ByVal ParamArray statements() As String) As clsXMLParameters
+        Dim source As clsXMLParameters = SaveSource(name, "", statements)
+        source.RecordID = source.RecordID
+        source.ServerType = CStr(ServerTypeToConnect.Fichier_Excel)
+        source.ExcelFullPathFilename = workbook
+        source.ExcelType = "Excel 12.0 Xml"
+        source.SaveParameter()
+        Return source
+    End Function
+
+    ''' <summary>The texts at path in the Data XML of the first file sent for one statement of a record.</summary>
+    Private Function SentValues(ByVal record As Guid, ByVal statementId As Integer, ByVal path As String) As String()
+        Dim received As New XmlDocument
+        received.Load(ReceivedFor(record).First(Function(f) IO.Path.GetFileName(f).StartsWith(record.ToString & "_" & statementId & "_")))
+        Dim data As New XmlDocument
+        data.LoadXml(received.DocumentElement.InnerText)
+        Return data.SelectNodes(path).Cast(Of XmlNode).Select(Function(n) n.InnerText).ToArray()
+    End Function
+
+    <Fact>
     Public Sub One_time_and_weekly_sources_run_at_their_times()
         SaveAccount(AccountPassword)
         Dim once As clsXMLParameters = SaveSource("Une fois", "Secret123", "SELECT * FROM Clients")

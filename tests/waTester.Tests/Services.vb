@@ -9,10 +9,11 @@ Public Class Services
 
     Public Shared Work As String = Path.Combine(Path.GetTempPath(), "waTester-tests-" & Guid.NewGuid.ToString("N"))
     Public Shared Received As String = Path.Combine(Work, "received")
+    Public Shared Root As String
     Private Processes As New List(Of Process)
 
     Public Sub New()
-        Dim root As String = AppDomain.CurrentDomain.BaseDirectory
+        Root = AppDomain.CurrentDomain.BaseDirectory
         While Not Directory.Exists(Path.Combine(root, "stubs"))
             root = Path.GetDirectoryName(root.TrimEnd("/"c))
         End While
