@@ -199,9 +199,7 @@ Public Class JobTests
                                                       End Function).ToList()
         Dim first = sent.First(Function(e) e.GetAttribute("statementId") = "1")
         Assert.Equal("Ventes", first.GetAttribute("name"))
-        Dim data As New XmlDocument
-        data.LoadXml(first.InnerText)
-        Assert.Equal({"Chaise", "Table", "Lampe"}, data.SelectNodes("/Data/Row/Produit").Cast(Of XmlNode).Select(Function(n) n.InnerText).ToArray())
+        Assert.Equal({"Chaise", "Table", "Lampe"}, SentValues(good.RecordID, 1, "/Data/Row/Produit"))
         Assert.Contains(sent, Function(e) e.GetAttribute("statementId") = "3" And e.InnerText.Contains("<Nom>Gagnon</Nom>"))
         Assert.DoesNotContain(sent, Function(e) e.GetAttribute("statementId") = "2")
         Assert.Contains("Jeux de données Ventes transmis avec succès.", form.txtStatus.Text)
