@@ -21,6 +21,7 @@ Public Class clsExtract
             Profile = Me.ObjectParam.ProfileGUID
             If Profile <> Guid.Empty Then Call ObjectParam.SaveParameterService()
         Catch ex As Exception
+            ObjectParam.ShowErrorMessage("Erreur 12", ex)
         End Try
     End Sub
 

@@ -220,9 +220,12 @@ Partial Public Class clsSQLProc
             ' A window that crosses midnight gets 24 hours added to its end so the range stays
             ' ordered. Example: start 22:00, end 02:00 gives an end of 26:00.
             If StartTime >= EndTime Then EndTime += New TimeSpan(24, 0, 0)
-            ' Once the current time of day is past the end, the whole window moves forward one
+            ' A time after midnight inside the window that started the day before counts from that
             ' day.
-            If Now.TimeOfDay > EndTime Then
+            If CurrentSchedule < StartTime And CurrentSchedule + New TimeSpan(24, 0, 0) <= EndTime Then CurrentSchedule += New TimeSpan(24, 0, 0)
+            ' Once the candidate time of day is past the end, the whole window moves forward one
+            ' day.
+            If CurrentSchedule > EndTime Then
                 StartTime += New TimeSpan(24, 0, 0)
                 EndTime += New TimeSpan(24, 0, 0)
             End If
@@ -330,7 +333,6 @@ Partial Public Class clsSQLProc
         Status = ""
         bError = False
 
-        bError = True
         ' The next time is computed before any statement runs, so it is set even when every
         ' statement fails.
         NextTimer()
@@ -448,11 +450,11 @@ Partial Public Class clsSQLProc
         Dim Result As String
         Try
             For Each ChildNode In myNode.ChildNodes
-                If myNode.Name = "TotalSales" Then
-                    If myNode.Attributes("RowId").Value = RowId Then
+                If ChildNode.Name = "TotalSales" Then
+                    If ChildNode.Attributes("RowId").Value = RowId Then
 
-                        If myNode.Name = "TotalSales" Then
-                            Result = myNode.Attributes("FieldName").Value
+                        If ChildNode.Name = "TotalSales" Then
+                            Result = ChildNode.Attributes("FieldName").Value
                             Return Result
                         End If
                     End If
@@ -469,11 +471,11 @@ Partial Public Class clsSQLProc
         Dim Result As String
         Try
             For Each ChildNode In myNode.ChildNodes
-                If myNode.Name = "TotalSales" Then
-                    If myNode.Attributes("RowId").Value = RowId Then
+                If ChildNode.Name = "TotalSales" Then
+                    If ChildNode.Attributes("RowId").Value = RowId Then
 
-                        If myNode.Name = "TotalSales" Then
-                            Result = myNode.Attributes("FieldName").Value
+                        If ChildNode.Name = "TotalSales" Then
+                            Result = ChildNode.Attributes("FieldName").Value
                             Return Result
                         End If
                     End If

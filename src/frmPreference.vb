@@ -196,7 +196,8 @@ Public Class frmPreference
 
         Next
         'Remove unwanted rows
-        For Each oRow In dgExtractionList.Rows
+        For i As Integer = dgExtractionList.Rows.Count - 1 To 0 Step -1
+            oRow = dgExtractionList.Rows(i)
             bFound = False
             For Each oWCFObject In oExtract.ObjectInXML
                 If oRow.Cells("Id").Value = oWCFObject.RecordId.ToString() Then

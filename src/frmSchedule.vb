@@ -184,8 +184,11 @@ Public Class frmSchedule
 
 
         pnlDaily.Enabled = False
+        pnlDaily.Visible = False
         pnlMonthly.Enabled = False
+        pnlMonthly.Visible = False
         pnlWeekly.Enabled = False
+        pnlWeekly.Visible = False
         gbDailyFrequency.Enabled = False
         gbDuration.Enabled = False
 

@@ -89,6 +89,8 @@ Public Class JobTests
                                 d.txtName.Text = "Quotidien"
                                 d.txtStatement1.Text = "SELECT * FROM Ventes"
                                 OnDialog(Of frmSchedule)(Sub(s)
+                                                             s.rbOneTime.Checked = True
+                                                             Assert.False(s.pnlDaily.Visible)
                                                              s.rbDaily.Checked = True
                                                              s.rbOccurOnce.Checked = True
                                                              s.dtOccurOnce.Value = at
@@ -202,7 +204,8 @@ Public Class JobTests
         Assert.Equal({"Chaise", "Table", "Lampe"}, SentValues(good.RecordID, 1, "/Data/Row/Produit"))
         Assert.Contains(sent, Function(e) e.GetAttribute("statementId") = "3" And e.InnerText.Contains("<Nom>Gagnon</Nom>"))
         Assert.DoesNotContain(sent, Function(e) e.GetAttribute("statementId") = "2")
-        Assert.Contains("Jeux de données Ventes transmis avec succès.", form.txtStatus.Text)
+        Assert.DoesNotContain("Jeux de données Ventes", form.txtStatus.Text)
+        Assert.Contains("Jeux de données Erreurs transmis avec succès.", form.txtStatus.Text)
 
         Assert.Contains("Erreur d'exécution de Erreurs. Requête SQL(1)", form.txtStatus.Text)
         Assert.Contains("no such table: Inconnue", form.txtStatus.Text)
@@ -282,9 +285,18 @@ Public Class JobTests
         SaveAccount(AccountPassword)
         Dim kept As clsXMLParameters = SaveSource("Gardée", "Secret123", "SELECT * FROM Clients")
         Dim removed As clsXMLParameters = SaveSource("Enlevée", "Secret123", "SELECT * FROM Clients")
+        Dim elsewhere() As clsXMLParameters = {SaveSource("Ailleurs 1", "Secret123", "SELECT 1"), SaveSource("Ailleurs 2", "Secret123", "SELECT 2")}
         Dim form As frmPreference = OpenMainWindow()
+        ' Another instance of the program removes two sources that follow each other in the grid.
+        For Each source As clsXMLParameters In elsewhere
+            source.RemoveRecord(source.RecordID)
+        Next
         SelectRow(form, removed.RecordID)
         form.btnRemove.PerformClick()
+        OnDialog(Of frmSQL)(Sub(d) d.btnCancel.PerformClick())
+        form.btnAdd.PerformClick()
+        CheckDialogs()
+        Assert.Equal({"Gardée"}, form.dgExtractionList.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Name").Value).ToArray())
         form.btnStart.PerformClick()
         Assert.True(RunUntil(Function() ReceivedFor(kept.RecordID).Length >= 2, 30))
         form.btnStop.PerformClick()

@@ -76,6 +76,23 @@ Public Class RuleTests
                                          End Sub)
         Assert.Equal(Seconds(start), proc.TimeToExtract)
 
+        ' Past the end of today's window, the next run waits for tomorrow's start.
+        start = Now.AddHours(-1)
+        proc = Planned(Sub(p)
+                           p.DailyFrequencyTime = DailyFrequencyHourOrMinute.Minute
+                           p.OccurStart = start
+                           p.OccurEnd = Now.AddSeconds(30)
+                       End Sub)
+        Assert.Equal(Seconds(start).AddDays(1), proc.TimeToExtract)
+
+        ' Inside a window that crosses midnight, after midnight, the next interval is kept.
+        Dim before As Date = Now
+        proc = Planned(Sub(p)
+                           p.OccurStart = Now.AddMinutes(2)
+                           p.OccurEnd = Now.AddMinutes(1)
+                       End Sub)
+        Assert.InRange(proc.TimeToExtract, before, Now.AddSeconds(1))
+
         proc = Planned(Sub(p)
                            p.EndNoDate = DurationDate.End_Date
                            p.DurationStart = Now.AddDays(-2)
