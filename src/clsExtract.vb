@@ -40,14 +40,14 @@ Public Class clsExtract
     End Sub
 
     Public Sub RunExtract()
-        Dim obje As Object
+        Dim oRecord As Object
         Dim MyMaxStatusLen As Integer
-        For Each obje In ObjectInXML
-            If obje.CanExtract Then
-                obje.Profile = Profile
-                obje.ReadCustomerData()
-                If obje.berror Then
-                    Status = vbCrLf & obje.Status & vbCrLf & Me.Status
+        For Each oRecord In ObjectInXML
+            If oRecord.CanExtract Then
+                oRecord.Profile = Profile
+                oRecord.ReadCustomerData()
+                If oRecord.bError Then
+                    Status = vbCrLf & oRecord.Status & vbCrLf & Me.Status
                 End If
                 MyMaxStatusLen = 3000
                 Try

@@ -380,9 +380,9 @@ Partial Public Class clsSQLProc
             ' the first table is renamed; any further result sets keep their default names.
             ds.DataSetName = "Data"
             ds.Tables.Item(0).TableName = "Row"
-            Dim stream As String = ds.GetXml()
+            Dim sXML As String = ds.GetXml()
             ' Each dataset is sent with its slot number 1 to 4 and the record name.
-            SendData(stmId, stream, Name)
+            SendData(stmId, sXML, Name)
             Status = Status & "Jeux de données " & Name & " transmis avec succès. " & Now.ToLongDateString.ToString & " " & Now.TimeOfDay.ToString & vbNewLine
         Catch ex As Exception
             Status = Status & "--------------------------------------------------------------------------------------------" & vbNewLine

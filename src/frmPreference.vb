@@ -6,7 +6,7 @@ Imports System.Windows.Forms
 
 Public Class frmPreference
     Private FileConfig As String
-    Public Onwer As Guid
+    Public OwnerIdentification As Guid
     Private oExtract As clsExtract
 
     Public Sub Extract()
@@ -31,7 +31,7 @@ Public Class frmPreference
         txtPassword.Text = oExtract.ObjectParam.AccountPassword
         Call VerifieAccount()
         Call CheckButton()
-        Call LoadAbbout()
+        Call LoadAbout()
 
         rtbMessage1.Rtf = My.Resources.Message1
         
@@ -120,7 +120,7 @@ Public Class frmPreference
 
         Dim bFound As Boolean = False
         Dim aGUID As Guid
-        Dim oWCFObject As Object
+        Dim oRecord As Object
         Dim oRow As DataGridViewRow
         Dim Status As String
         Dim recId As Guid
@@ -128,8 +128,8 @@ Public Class frmPreference
         Dim dtValue As DateTime
         Dim sValue As String
         'Add Missing Rows
-        For Each oWCFObject In oExtract.ObjectInXML
-            aGUID = oWCFObject.RecordID
+        For Each oRecord In oExtract.ObjectInXML
+            aGUID = oRecord.RecordID
             bFound = False
             For Each oRow In dgExtractionList.Rows
                 If oRow.Cells("Id").Value = aGUID.ToString Then
@@ -150,12 +150,12 @@ Public Class frmPreference
             End If
         Next
 
-        For Each oWCFObject In oExtract.ObjectInXML
+        For Each oRecord In oExtract.ObjectInXML
             Status = ""
-            recId = oWCFObject.RecordID
-            Name = oWCFObject.Name
+            recId = oRecord.RecordID
+            Name = oRecord.Name
 
-            If oWCFObject.Enabled() Then
+            If oRecord.Enabled() Then
                 Status = "Enabled"
             Else
                 Status = "Disabled"
@@ -163,7 +163,7 @@ Public Class frmPreference
 
             ' Only clsSQLProc records get their cells filled; rows for any other type keep the
             ' empty strings written when they were added.
-            If TypeOf oWCFObject Is clsSQLProc Then
+            If TypeOf oRecord Is clsSQLProc Then
 
                 For Each oRow In dgExtractionList.Rows
                     If oRow.Cells("Id").Value = recId.ToString Then
@@ -172,22 +172,22 @@ Public Class frmPreference
                         ' A TimeToExtract equal to this sentinel is shown as not scheduled; any
                         ' other value is formatted as month name, day, year, weekday and 24-hour
                         ' time.
-                        If oWCFObject.TimeToExtract = #1/1/1753# Then
+                        If oRecord.TimeToExtract = #1/1/1753# Then
                             sValue = "Non planifier"
                         Else
-                            sValue = Format(oWCFObject.TimeToExtract, "MMMM dd, yyyy - dddd HH:mm:ss")
+                            sValue = Format(oRecord.TimeToExtract, "MMMM dd, yyyy - dddd HH:mm:ss")
                         End If
 
                         oRow.Cells("Extraction_in").Value = sValue
-                        oRow.Cells("Name").Value = oWCFObject.Name
+                        oRow.Cells("Name").Value = oRecord.Name
 
-                        If oWCFObject.Enabled Then
+                        If oRecord.Enabled Then
                             oRow.Cells("Enabled").Value = "Activé"
                         Else
                             oRow.Cells("Enabled").Value = "Désactivé"
                         End If
 
-                        oRow.Cells("Connector").Value = GetServerType(oWCFObject.ServerType)
+                        oRow.Cells("Connector").Value = GetServerType(oRecord.ServerType)
 
                     End If
                 Next
@@ -199,8 +199,8 @@ Public Class frmPreference
         For i As Integer = dgExtractionList.Rows.Count - 1 To 0 Step -1
             oRow = dgExtractionList.Rows(i)
             bFound = False
-            For Each oWCFObject In oExtract.ObjectInXML
-                If oRow.Cells("Id").Value = oWCFObject.RecordId.ToString() Then
+            For Each oRecord In oExtract.ObjectInXML
+                If oRow.Cells("Id").Value = oRecord.RecordId.ToString() Then
                     bFound = True
                 End If
 
@@ -267,7 +267,7 @@ Public Class frmPreference
         End If
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStop.Click
+    Private Sub btnStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStop.Click
         Timer1.Enabled = False
         Call CheckButton()
     End Sub
@@ -277,7 +277,7 @@ Public Class frmPreference
     ''' <summary>
     ''' Enabling the timer does not extract at once; the first run happens one Interval later.
     ''' </summary>
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStart.Click
+    Private Sub btnStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStart.Click
         LastExtract = Now
         Timer1.Enabled = True
         Call CheckButton()
@@ -359,7 +359,7 @@ Public Class frmPreference
         oExtract.ObjectParam.UserAccount = txtUserName.Text
         oExtract.ObjectParam.AccountPassword = txtPassword.Text
         oExtract.SetAccount()
-        Onwer = oExtract.OwnerIdentification
+        OwnerIdentification = oExtract.OwnerIdentification
         If oExtract.Profile = New Guid("00000000-0000-0000-0000-000000000000") Then
             lblAccountStatus.Text = "Profil invalide!"
         Else
@@ -370,7 +370,7 @@ Public Class frmPreference
 
 #Region "about"
 
-    Public Sub LoadAbbout()
+    Public Sub LoadAbout()
         Me.Text = AssemblyTitle
 
         ' Initialize all of the text displayed on the About Box.

@@ -268,7 +268,7 @@ Public Class frmSchedule
         CheckRadio()
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
+    Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
         ' Saves before closing; Button2 closes without saving, so the stored record keeps its
         ' previous values.
         SaveParameter()
@@ -500,7 +500,7 @@ Public Class frmSchedule
     End Function
 
     ''' <summary>
-    ''' Returns False on any rule broken and disables btnOk, which is what keeps Button1_Click from
+    ''' Returns False on any rule broken and disables btnOk, which is what keeps btnOk_Click from
     ''' saving such input.
     ''' </summary>
     Public Function ValidSchedule() As Boolean
