@@ -19,11 +19,10 @@ Partial Public Class clsSQLProc
 
     Dim oXMLParam As clsXMLParameters
     ''' <summary>
-    ''' TimeToExtract holds 1753-01-01 to mean "nothing scheduled". ResetTimer, CanExtract,
-    ''' SetOneTime and SetDaily all compare against this exact value, so it must stay the same
-    ''' everywhere.
+    ''' TimeToExtract holds clsXMLParameters.MinDate to mean "nothing scheduled". ResetTimer,
+    ''' CanExtract, SetOneTime and SetDaily all compare against this exact value.
     ''' </summary>
-    Public TimeToExtract As Date = New Date(1753, 1, 1)
+    Public TimeToExtract As Date = clsXMLParameters.MinDate
     Dim LastTimeToExtract As Date
     Public isExtractTime As Boolean = False
 
@@ -146,14 +145,14 @@ Partial Public Class clsSQLProc
     End Property
 
     Public Sub ResetTimer()
-        TimeToExtract = New Date(1753, 1, 1)
+        TimeToExtract = clsXMLParameters.MinDate
     End Sub
 
     Public Function CanExtract() As Boolean
 
         ' A run is due only when a real time is set, that time has passed, and the record is
         ' enabled. The sentinel date is earlier than Now, so the sentinel check is what blocks it.
-        If TimeToExtract < Now And TimeToExtract <> New Date(1753, 1, 1) And Enabled = True Then
+        If TimeToExtract < Now And TimeToExtract <> clsXMLParameters.MinDate And Enabled = True Then
             Return True
         Else
             Return False
@@ -175,10 +174,10 @@ Partial Public Class clsSQLProc
     Public Sub SetOneTime()
         ' The start date is taken only when nothing is pending and that moment is still to come;
         ' the call made when the source runs clears it, so a one-time source runs once.
-        If TimeToExtract = New Date(1753, 1, 1) And oXMLParam.StartDate > Now Then
+        If TimeToExtract = clsXMLParameters.MinDate And oXMLParam.StartDate > Now Then
             TimeToExtract = oXMLParam.StartDate
         Else
-            TimeToExtract = New Date(1753, 1, 1)
+            TimeToExtract = clsXMLParameters.MinDate
         End If
     End Sub
 
@@ -188,7 +187,7 @@ Partial Public Class clsSQLProc
 
         If oXMLParam.OccurOnceEvery = DailyFrequencyType.Occur_Once Then
             RecursEachDay = oXMLParam.DailyRecur
-            If TimeToExtract = New Date(1753, 1, 1) Then
+            If TimeToExtract = clsXMLParameters.MinDate Then
                 TheDate = Now.Date
                 ' The time of day comes from OccurOnce and is placed on today's date. If that
                 ' moment has already passed, it moves forward by DailyRecur days. Example: 08:30,
@@ -256,7 +255,7 @@ Partial Public Class clsSQLProc
         If StartTime >= EndTime Then EndTime += New TimeSpan(24, 0, 0)
         Dim TheDate As Date = NextInterval()
 
-        TimeToExtract = New Date(1753, 1, 1)
+        TimeToExtract = clsXMLParameters.MinDate
         ' Yesterday comes first, since its window may run past midnight into today.
         For i As Integer = -1 To 7 * Recur
             Dim TheDay As Date = Now.Date.AddDays(i)
@@ -270,7 +269,7 @@ Partial Public Class clsSQLProc
                 ElseIf TheDate <= TheDay + EndTime Then
                     TimeToExtract = TheDate
                 End If
-                If TimeToExtract <> New Date(1753, 1, 1) Then Exit For
+                If TimeToExtract <> clsXMLParameters.MinDate Then Exit For
             End If
         Next
 
@@ -295,13 +294,13 @@ Partial Public Class clsSQLProc
         ' Without an end date, only the start bound applies.
         If oXMLParam.EndNoDate = DurationDate.End_Date Then
             If TimeToExtract < oXMLParam.DurationStart Then
-                TimeToExtract = New Date(1753, 1, 1)
+                TimeToExtract = clsXMLParameters.MinDate
             ElseIf TimeToExtract > oXMLParam.DurationEnd Then
-                TimeToExtract = New Date(1753, 1, 1)
+                TimeToExtract = clsXMLParameters.MinDate
             End If
         Else
             If TimeToExtract < oXMLParam.DurationStart Then
-                TimeToExtract = New Date(1753, 1, 1)
+                TimeToExtract = clsXMLParameters.MinDate
             End If
         End If
     End Sub

@@ -172,7 +172,7 @@ Public Class frmPreference
                         ' A TimeToExtract equal to this sentinel is shown as not scheduled; any
                         ' other value is formatted as month name, day, year, weekday and 24-hour
                         ' time.
-                        If oRecord.TimeToExtract = #1/1/1753# Then
+                        If oRecord.TimeToExtract = clsXMLParameters.MinDate Then
                             sValue = "Non planifier"
                         Else
                             sValue = Format(oRecord.TimeToExtract, "MMMM dd, yyyy - dddd HH:mm:ss")
@@ -360,7 +360,7 @@ Public Class frmPreference
         oExtract.ObjectParam.AccountPassword = txtPassword.Text
         oExtract.SetAccount()
         OwnerIdentification = oExtract.OwnerIdentification
-        If oExtract.Profile = New Guid("00000000-0000-0000-0000-000000000000") Then
+        If oExtract.Profile = Guid.Empty Then
             lblAccountStatus.Text = "Profil invalide!"
         Else
             lblAccountStatus.Text = "Profil vérifié avec succès!"
