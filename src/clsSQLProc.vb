@@ -345,16 +345,13 @@ Partial Public Class clsSQLProc
     End Sub
 
     Public Function GetConnectionExcel() As String
-        Dim sConnection As String
         ' HDR=YES takes the first sheet row as column names, and IMEX=1 reads mixed-type columns
         ' as text. ExcelType is inserted into Extended Properties as it stands.
-        sConnection = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ExcelFullPathFilename & ";Extended Properties=""" & ExcelType & ";HDR=YES; IMEX=1"""
-        Return sConnection
+        Return "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & ExcelFullPathFilename & ";Extended Properties=""" & ExcelType & ";HDR=YES; IMEX=1"""
     End Function
 
     Public Function GetConnectionSQL() As String
-        Dim sConnection As String = "User Id=" & UserName & ";Password=" & Password & ";Initial Catalog=" & Database & ";Data Source=" & Server & ";  Max Pool Size=25;Min Pool Size=5;Connection Timeout=60000"
-        Return sConnection
+        Return "User Id=" & UserName & ";Password=" & Password & ";Initial Catalog=" & Database & ";Data Source=" & Server & ";  Max Pool Size=25;Min Pool Size=5;Connection Timeout=60000"
     End Function
 
     Public Sub ReadStatement(ByVal stmId As Integer)
@@ -382,10 +379,10 @@ Partial Public Class clsSQLProc
             Dim sXML As String = ds.GetXml()
             ' Each dataset is sent with its slot number 1 to 4 and the record name.
             SendData(stmId, sXML, Name)
-            Status = Status & "Jeux de données " & Name & " transmis avec succès. " & Now.ToLongDateString.ToString & " " & Now.TimeOfDay.ToString & vbNewLine
+            Status = Status & "Jeux de données " & Name & " transmis avec succès. " & Now.ToLongDateString & " " & Now.TimeOfDay.ToString & vbNewLine
         Catch ex As Exception
             Status = Status & "--------------------------------------------------------------------------------------------" & vbNewLine
-            Status = Status & "Erreur d'exécution de " & Name & ". Requête SQL(" & stmId & "). " & Now.ToLongDateString.ToString & " " & Now.TimeOfDay.ToString & vbNewLine
+            Status = Status & "Erreur d'exécution de " & Name & ". Requête SQL(" & stmId & "). " & Now.ToLongDateString & " " & Now.TimeOfDay.ToString & vbNewLine
             Status = Status & ex.Message & vbNewLine
             Status = Status & "--------------------------------------------------------------------------------------------" & vbNewLine
             bError = True
@@ -446,43 +443,25 @@ Partial Public Class clsSQLProc
 
     Public Function GetfieldNameInTotalSalesXML(ByVal myNode As System.Xml.XmlNode, ByVal RowId As Integer) As String
         Dim ChildNode As XmlNode
-        Dim Result As String
-        Try
-            For Each ChildNode In myNode.ChildNodes
-                If ChildNode.Name = "TotalSales" Then
-                    If ChildNode.Attributes("RowId").Value = RowId Then
-
-                        If ChildNode.Name = "TotalSales" Then
-                            Result = ChildNode.Attributes("FieldName").Value
-                            Return Result
-                        End If
-                    End If
+        For Each ChildNode In myNode.ChildNodes
+            If ChildNode.Name = "TotalSales" Then
+                If ChildNode.Attributes("RowId").Value = RowId Then
+                    Return ChildNode.Attributes("FieldName").Value
                 End If
-            Next
-        Finally
-
-        End Try
+            End If
+        Next
         Return ""
     End Function
 
     Public Function GetfieldNameInOrderXML(ByVal myNode As System.Xml.XmlNode, ByVal RowId As Integer) As String
         Dim ChildNode As XmlNode
-        Dim Result As String
-        Try
-            For Each ChildNode In myNode.ChildNodes
-                If ChildNode.Name = "TotalSales" Then
-                    If ChildNode.Attributes("RowId").Value = RowId Then
-
-                        If ChildNode.Name = "TotalSales" Then
-                            Result = ChildNode.Attributes("FieldName").Value
-                            Return Result
-                        End If
-                    End If
+        For Each ChildNode In myNode.ChildNodes
+            If ChildNode.Name = "TotalSales" Then
+                If ChildNode.Attributes("RowId").Value = RowId Then
+                    Return ChildNode.Attributes("FieldName").Value
                 End If
-            Next
-        Finally
-
-        End Try
+            End If
+        Next
         Return ""
     End Function
 

@@ -553,7 +553,6 @@ Public Class clsXMLParameters
     End Function
 
     Public Function GetAttribInt(ByVal oNode As XmlNode, ByVal Attribname As String, ByVal DefaultValue As Integer) As Integer
-        Dim retour As Integer
         Dim oAttribute As XmlAttribute = oNode.Attributes(Attribname)
         If oAttribute Is Nothing Then
             Return DefaultValue
@@ -563,8 +562,7 @@ Public Class clsXMLParameters
             Else
                 ' Text that is not an integer makes CType throw InvalidCastException; only a
                 ' missing or empty attribute falls back to DefaultValue.
-                retour = CType(oAttribute.InnerText, Integer)
-                Return retour
+                Return CType(oAttribute.InnerText, Integer)
             End If
 
         End If
@@ -610,8 +608,7 @@ Public Class clsXMLParameters
         If oAttribute.InnerText = "" Then
             Return MinDate
         End If
-        Dim sDate As String = oAttribute.InnerText
-        Return GetXMLHeure(sDate)
+        Return GetXMLHeure(oAttribute.InnerText)
     End Function
 
     Public Function GetAttribDate(ByVal oNode As XmlNode, ByVal Attribname As String) As Date
@@ -623,19 +620,12 @@ Public Class clsXMLParameters
             Return MinDate
         End If
 
-        Dim sDate As String = oAttribute.InnerText
-        Return GetXMLDate(sDate)
+        Return GetXMLDate(oAttribute.InnerText)
     End Function
     Public Function GetXMLHeure(ByVal sDate As String) As DateTime
-        Dim year As Integer
         Dim hour As Integer = 0
-        Dim day As Integer
         Dim minute As Integer = 0
-        Dim month As Integer
         Dim second As Integer = 0
-        year = 1
-        month = 1
-        day = 1
         ' Text without a "T" is read as midnight.
         If sDate.Contains("T") Then
             ' Only the time is kept and the date part is MinDate; a stored value whose time part
@@ -645,8 +635,7 @@ Public Class clsXMLParameters
             second = CType(sDate.Substring(17, 2), Integer)
         End If
 
-        Dim retour As New Date(MinDate.Year, MinDate.Month, MinDate.Day, hour, minute, second)
-        Return retour
+        Return New Date(MinDate.Year, MinDate.Month, MinDate.Day, hour, minute, second)
     End Function
 
     Public Function GetXMLDate(ByVal sDate As String) As DateTime
@@ -666,8 +655,7 @@ Public Class clsXMLParameters
             minute = CType(sDate.Substring(14, 2), Integer)
             second = CType(sDate.Substring(17, 2), Integer)
         End If
-        Dim retour As New DateTime(year, month, day, hour, minute, second)
-        Return retour
+        Return New DateTime(year, month, day, hour, minute, second)
     End Function
     Public Function GetXMLExtractionList() As XmlNodeList
         If Not IO.File.Exists(FileConfig) Then
@@ -709,7 +697,6 @@ Public Class clsXMLParameters
         Dim nodeList As XmlNodeList
         Dim cAttribute As XmlAttribute
         Dim tempRecordId As Guid
-        Dim clsSQL As Object
         Dim item As Object
 
         nodeList = doc.SelectNodes("//Service/Extraction/SQL")
@@ -720,8 +707,7 @@ Public Class clsXMLParameters
             If cAttribute.Value = "1" Then
                 cAttribute = item.Attributes("Id")
                 tempRecordId = New Guid(cAttribute.InnerText)
-                clsSQL = New clsSQLProc(tempRecordId)
-                cExtractionlist.Add(clsSQL)
+                cExtractionlist.Add(New clsSQLProc(tempRecordId))
             End If
         Next
         Return cExtractionlist
@@ -743,15 +729,13 @@ Public Class clsXMLParameters
         Dim nodeList As XmlNodeList
         Dim cAttribute As XmlAttribute
         Dim tempRecordId As Guid
-        Dim clsSQL As Object
         Dim item As Object
 
         nodeList = doc.SelectNodes("//Service/Extraction/SQL")
         For Each item In nodeList
             cAttribute = item.Attributes("Id")
             tempRecordId = New Guid(cAttribute.InnerText)
-            clsSQL = New clsSQLProc(tempRecordId)
-            clist.Add(clsSQL)
+            clist.Add(New clsSQLProc(tempRecordId))
         Next
         Return clist
     End Function

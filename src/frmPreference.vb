@@ -53,7 +53,6 @@ Public Class frmPreference
 
     Public Sub LogStatus(ByVal Message As String)
 
-        Dim sError As String
         Dim maxLog As Integer
         maxLog = 3000
 
@@ -68,9 +67,8 @@ Public Class frmPreference
                 oExtract.Status = oExtract.Status.Substring(0, (maxLog - 1))
             End If
         Catch ex As Exception
-            sError = ex.Message()
         End Try
-        oExtract.Status = vbNewLine & Message & "    " & Now.ToLongDateString.ToString & " " & Now.TimeOfDay.ToString & oExtract.Status
+        oExtract.Status = vbNewLine & Message & "    " & Now.ToLongDateString & " " & Now.TimeOfDay.ToString & oExtract.Status
         txtStatus.Text = oExtract.Status
     End Sub
     ''' <summary>
@@ -122,10 +120,7 @@ Public Class frmPreference
         Dim aGUID As Guid
         Dim oRecord As Object
         Dim oRow As DataGridViewRow
-        Dim Status As String
         Dim recId As Guid
-        Dim Name As String
-        Dim dtValue As DateTime
         Dim sValue As String
         'Add Missing Rows
         For Each oRecord In oExtract.ObjectInXML
@@ -151,15 +146,7 @@ Public Class frmPreference
         Next
 
         For Each oRecord In oExtract.ObjectInXML
-            Status = ""
             recId = oRecord.RecordID
-            Name = oRecord.Name
-
-            If oRecord.Enabled() Then
-                Status = "Enabled"
-            Else
-                Status = "Disabled"
-            End If
 
             ' Only clsSQLProc records get their cells filled; rows for any other type keep the
             ' empty strings written when they were added.
@@ -168,7 +155,6 @@ Public Class frmPreference
                 For Each oRow In dgExtractionList.Rows
                     If oRow.Cells("Id").Value = recId.ToString Then
 
-                        dtValue.ToLongTimeString()
                         ' A TimeToExtract equal to this sentinel is shown as not scheduled; any
                         ' other value is formatted as month name, day, year, weekday and 24-hour
                         ' time.

@@ -392,7 +392,6 @@ Public Class frmSchedule
 
     Public Function RemoveSeconde(ByVal oDate As Date) As Date
 
-        Dim originalSec As Integer = oDate.Second
         ' Drops only the seconds, not the milliseconds: 14:05:37.250 becomes 14:05:00.250. Only
         ' StartDate goes through this; the other dates are saved as picked.
         Return oDate.AddSeconds(-oDate.Second)
